@@ -3,6 +3,9 @@
 ''' </summary>
 Friend Module Dialogs
 
+    ''' <summary>The title of the last box answered.</summary>
+    Public AnsweredTitle As String
+
     ''' <summary>
     ''' Starts a UI-thread timer before the click that opens the box. Once the box is open it types
     ''' FileName into its "File name" box, if one is given, and presses the button captioned Answer.
@@ -15,6 +18,7 @@ Friend Module Dialogs
                 Dim Box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(F) F.Modal)
                 If Box Is Nothing Then Return
                 Tick.Stop()
+                AnsweredTitle = Box.Text
                 Dim Controls = Box.Controls.Cast(Of Control)()
                 If FileName IsNot Nothing Then
                     Controls.OfType(Of ComboBox)().First(Function(C) C.GetType() Is GetType(ComboBox) AndAlso C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName

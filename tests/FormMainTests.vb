@@ -89,11 +89,8 @@ Public Class FormMainTests
         Main.ButtonNow.PerformClick()
         Assert.Equal(Date.Now.ToString("yyyy MM dd") & ".00", Main.MaskedTextBoxYear.Text & " " & Main.MaskedTextBoxMonth.Text & " " & Main.MaskedTextBoxDay.Text)
 
-        Main.MaskedTextBoxYear.Text = "1957"
-        Main.MaskedTextBoxMonth.Text = "10"
-        Main.MaskedTextBoxDay.Text = "04.81"
         Main.CheckBoxShowAdj.Checked = True
-        Main.Button1.PerformClick()
+        TestAt(Main, "1957", "10", "04.81")
         Assert.Equal(Lines("Input epoch = 2451545", "Final epoch = 2436116.30999994", "Input RA  = 0", "Input DEC = 0",
                            "CalRaCmd  = :Sr 23:57:50#", "CalDecCmd = :Sd -00*14:06#", "", ""), Main.TextBox1.Text)
     End Sub
@@ -101,10 +98,7 @@ Public Class FormMainTests
     <Fact>
     Sub TestPrecessesForwardFromJanuary()
         ' January counts as month 13 of the year before; a later date moves RA and DEC the other way.
-        Main.MaskedTextBoxYear.Text = "2050"
-        Main.MaskedTextBoxMonth.Text = "01"
-        Main.MaskedTextBoxDay.Text = "01.50"
-        Main.Button1.PerformClick()
+        TestAt(Main, "2050", "01", "01.50")
         Assert.Equal(Lines("CalRaCmd  = :Sr 00:02:34#", "CalDecCmd = :Sd +00*16:42#", "", ""), Main.TextBox1.Text)
     End Sub
 
@@ -188,6 +182,14 @@ Public Class FormMainTests
         Assert.Equal(Checked, Form.CheckBoxEpoch.Checked)
         Assert.Equal(Format(Index, "00") & ".50", Form.MaskedTextBoxDay.Text)
         Assert.Equal(Place, Form.Location)
+    End Sub
+
+    ''' <summary>Fills the test date boxes and clicks Test.</summary>
+    Friend Shared Sub TestAt(Form As FormMain, Year As String, Month As String, Day As String)
+        Form.MaskedTextBoxYear.Text = Year
+        Form.MaskedTextBoxMonth.Text = Month
+        Form.MaskedTextBoxDay.Text = Day
+        Form.Button1.PerformClick()
     End Sub
 
     Friend Shared Function Lines(ParamArray Text() As String) As String
