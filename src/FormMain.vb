@@ -60,7 +60,7 @@ Public Class FormMain
         Dim A As Integer
 
         ' Turns off the cross-thread check so the DataReceived handlers, which run on a worker
-        ' thread, can read checkboxes and write TextBox1.
+        ' thread, can read checkboxes and the adjust boxes. They write TextBox1 through Invoke.
         Control.CheckForIllegalCrossThreadCalls = False
         'Checks window is not off screen
         If Location.X < 0 Or Location.Y < 0 Then
@@ -357,6 +357,8 @@ Public Class FormMain
                         Else
                             PosRaS = RaS - RaAdjust
                         End If
+                        ' Wraps into 0..24 h, so an offset past 0 h or 24 h comes round the other side.
+                        PosRaS = PosRaS - Int(PosRaS / 86400) * 86400
 
                         'Convert seconds to H M S.S
                         RsH = Int(PosRaS / 3600)
@@ -407,19 +409,23 @@ Public Class FormMain
                         LastDEC = NewDecCmd
 
                         If CheckBoxShowAdj.Checked = True Then
-                            TextBox1.SelectedText = "InRaCmd   = " & InRa & NL
-                            TextBox1.SelectedText = "NewRaCmd  = " & NewRaCmd & NL
-                            TextBox1.SelectedText = "InDecCmd  = " & Mid(Cmds(A), 1, 13) & "#" & NL
-                            TextBox1.SelectedText = "NewDecCmd = " & NewDecCmd & NL & NL
+                            ' This runs on the port's thread, so the window's own thread writes TextBox1.
+                            Me.Invoke(New MethodInvoker(Sub()
+                                                            TextBox1.SelectedText = "InRaCmd   = " & InRa & NL
+                                                            TextBox1.SelectedText = "NewRaCmd  = " & NewRaCmd & NL
+                                                            TextBox1.SelectedText = "InDecCmd  = " & Mid(Cmds(A), 1, 13) & "#" & NL
+                                                            TextBox1.SelectedText = "NewDecCmd = " & NewDecCmd & NL & NL
+                                                        End Sub))
                         End If
 
                         DelayWrite = False
                         IgnoreResp = True
                         SerialPort1.Write("1")
                         CountAP2 += 1
-                        ' Replaces the whole buffer, so this read forwards only the two rebuilt
-                        ' commands. DelayWrite is now False, so the caller sends them together.
-                        DataIn = NewRaCmd & NewDecCmd
+                        ' Puts the two rebuilt commands in place of the :Sd and drops a held :Sr that
+                        ' came in this read, keeping any other commands. DelayWrite is now False, so
+                        ' the caller sends them together.
+                        DataIn = Replace(Replace(DataIn, InRa, ""), Cmds(A) & "#", NewRaCmd & NewDecCmd)
                     Else
 
                         'Convert string to seconds and sign
@@ -667,7 +673,7 @@ Public Class FormMain
                 ' Devices whose status is not OK are skipped.
                 If Item.GetPropertyValue("Status") <> "OK" Then Start = 0
                 If Start > 0 Then
-                    A = InStr(Names, ")")
+                    A = InStr(Start, Names, ")")
                     Line.Add(Mid(Names, Start + 1, A - Start - 1) & "     " & Mid(Names, 1, Start - 2))
                 End If
             Next
@@ -836,10 +842,13 @@ Public Class FormMain
 
     Public Function CalcRaDec(ByVal InitEpoch As Double, ByVal FinalEpoch As Double, ByVal RAhours As Double, ByVal DECdegs As Double)
         If CheckBoxShowAdj.Checked = True Then
-            TextBox1.SelectedText = "Input epoch = " & InitEpoch & NL
-            TextBox1.SelectedText = "Final epoch = " & FinalEpoch & NL
-            TextBox1.SelectedText = "Input RA  = " & RAhours & NL
-            TextBox1.SelectedText = "Input DEC = " & DECdegs & NL
+            ' The relay calls this on the port's thread, so the window's own thread writes TextBox1.
+            Me.Invoke(New MethodInvoker(Sub()
+                                            TextBox1.SelectedText = "Input epoch = " & InitEpoch & NL
+                                            TextBox1.SelectedText = "Final epoch = " & FinalEpoch & NL
+                                            TextBox1.SelectedText = "Input RA  = " & RAhours & NL
+                                            TextBox1.SelectedText = "Input DEC = " & DECdegs & NL
+                                        End Sub))
         End If
 
         Dim i As Double
@@ -936,7 +945,16 @@ Public Class FormMain
         f = (f - i) * 60
 
         minutes = Int(f)
-        secs = (f - minutes) * 60
+        ' Seconds are rounded as they are shown, tenths for the long form, and 60 carries on.
+        secs = Math.Round((f - minutes) * 60, If(InRaLen > 12, 1, 0), MidpointRounding.AwayFromZero)
+        If secs >= 60 Then
+            secs = secs - 60
+            minutes = minutes + 1
+        End If
+        If minutes >= 60 Then
+            minutes = minutes - 60
+            i = (i + 1) Mod 24
+        End If
 
         NewRaH = Format(i, "00")
         NewRaM = Format(minutes, "00")
@@ -955,7 +973,16 @@ Public Class FormMain
         f = (f - i) * 60.0
 
         minutes = Int(f)
-        secs = (f - minutes) * 60
+        ' Seconds are rounded as they are shown, and 60 carries into the minutes and degrees.
+        secs = Math.Round((f - minutes) * 60, MidpointRounding.AwayFromZero)
+        If secs >= 60 Then
+            secs = secs - 60
+            minutes = minutes + 1
+        End If
+        If minutes >= 60 Then
+            minutes = minutes - 60
+            i = i + 1
+        End If
         sign = "+"
         If decOut < 0.0 Then
             sign = "-"

@@ -1,10 +1,8 @@
 ' Stand-in for System.IO.Ports.SerialPort, compiled into the program only off Windows. Under Mono the
 ' framework's class never raises DataReceived and cannot open a pseudo-terminal, so the relay would
 ' not run. This one opens PortName as a path in the working folder (such as a link that socat makes
-' to a pseudo-terminal) and raises DataReceived from a background reader. Line settings are kept only:
-' a pseudo-terminal has none. Windows hands a control's calls from another thread to the window's
-' own thread; Mono's controls hang instead (a text box that scrolls waits forever), so the handlers
-' run on the thread that opened the port, through its SynchronizationContext, while reading goes on.
+' to a pseudo-terminal) and, like the framework's class, raises DataReceived on a thread-pool thread
+' while a background reader goes on reading. Line settings are kept only: a pseudo-terminal has none.
 Imports System.ComponentModel
 Imports System.Runtime.InteropServices
 Imports System.Text
@@ -27,11 +25,11 @@ Namespace Global.System.IO.Ports
         Private Const ReadWrite As Integer = 2
         Private Const NoControllingTerminal As Integer = &H100
         Private Const PollIn As Short = 1
+        Private Const DiscardInput As Integer = 0
 
         ' The open file descriptor, or -1 while closed.
         Private Handle As Integer = -1
         Private Reader As Thread
-        Private Context As SynchronizationContext
         ' What has arrived and not yet been read.
         Private ReadOnly Unread As New StringBuilder()
         ' A handler is running; MoreArrived is set when bytes come in meanwhile.
@@ -61,6 +59,10 @@ Namespace Global.System.IO.Ports
         Private Shared Function WriteFile(Fd As Integer, Buffer() As Byte, Count As IntPtr) As IntPtr
         End Function
 
+        <DllImport("libc", EntryPoint:="tcflush")>
+        Private Shared Function Flush(Fd As Integer, Queue As Integer) As Integer
+        End Function
+
         <DllImport("libc", EntryPoint:="poll")>
         Private Shared Function Poll(Fds() As PollFd, Count As UInteger, Timeout As Integer) As Integer
         End Function
@@ -87,10 +89,11 @@ Namespace Global.System.IO.Ports
         Public Sub Open()
             Dim Fd As Integer = OpenFile(Path.GetFullPath(PortName), ReadWrite Or NoControllingTerminal)
             If Fd < 0 Then Throw New IOException("The port '" & PortName & "' does not exist.")
+            ' A port receives nothing while it is closed, so what waited in the pseudo-terminal is dropped.
+            Flush(Fd, DiscardInput)
             SyncLock Unread
                 Unread.Clear()
             End SyncLock
-            Context = SynchronizationContext.Current
             Handle = Fd
             Reader = New Thread(Sub() ReadLoop(Fd)) With {.IsBackground = True, .Name = PortName}
             Reader.Start()
@@ -154,11 +157,8 @@ Namespace Global.System.IO.Ports
 
         Private Sub RaiseDataReceived(State As Object)
             Dim Args = CType(Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {SerialData.Chars}, Nothing), SerialDataReceivedEventArgs)
-            Dim Raise As SendOrPostCallback = Sub(Unused)
-                                                  If IsOpen Then RaiseEvent DataReceived(Me, Args)
-                                              End Sub
             Do
-                If Context Is Nothing Then Raise(Nothing) Else Context.Send(Raise, Nothing)
+                If IsOpen Then RaiseEvent DataReceived(Me, Args)
                 SyncLock Unread
                     ' Bytes that came in while the handler ran and that it left unread are a new arrival.
                     Raising = MoreArrived AndAlso Unread.Length > 0

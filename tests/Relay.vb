@@ -61,13 +61,13 @@ Friend Class Peer
         Stream.Dispose()
     End Sub
 
-    ''' <summary>Runs the window's messages for a while.</summary>
+    ''' <summary>Runs the window's message loop for a while, as the running program does.</summary>
     Public Shared Sub Pump(Milliseconds As Integer)
-        Dim Until As Date = Date.Now.AddMilliseconds(Milliseconds)
-        While Date.Now < Until
-            Application.DoEvents()
-            Thread.Sleep(5)
-        End While
+        Using Running As New ApplicationContext(), Ending As New Windows.Forms.Timer() With {.Interval = Milliseconds}
+            AddHandler Ending.Tick, Sub() Running.ExitThread()
+            Ending.Start()
+            Application.Run(Running)
+        End Using
     End Sub
 
     Public Shared Function WaitFor(Condition As Func(Of Boolean)) As Boolean

@@ -41,9 +41,8 @@ Public Class RelayTests
         Directory.Delete(Folder, True)
     End Sub
 
-    ''' <summary>Clicks Start as the running program would, with the window's thread taking the port events.</summary>
+    ''' <summary>Clicks Start, which opens both ports.</summary>
     Private Sub Start()
-        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Main.ButtonStart.PerformClick()
         Assert.Equal("Stop", Main.ButtonStart.Text)
     End Sub
@@ -76,10 +75,8 @@ Public Class RelayTests
         Assert.True(Main.ComboBoxSC.Enabled And Main.ComboBoxAP.Enabled)
         Assert.False(Main.LabelS1.Visible)
 
-        ' What the software sends while stopped waits for the next Start.
-        Software.Send(":GR#")
         Start()
-        Assert.Equal(":GR#", Mount.Take(4))
+        Assert.Equal(":GR#", Relay(":GR#", ":GR#"))
     End Sub
 
     <Fact>
@@ -108,9 +105,13 @@ Public Class RelayTests
         Assert.Equal("12:30:36#", Software.Take(9))
         Assert.Equal(":Sr 12:32:06.7#", Relay(":Sr 12:30:36.2#", ":Sr 12:32:06.7#"))
         Assert.Equal(":Sd +45*09:50#", Relay(":Sd +45*10:20#", ":Sd +45*09:50#"))
+        ' RA comes round past 24 h and below 0 h.
+        Assert.Equal(":Sr 00:00:30#", Relay(":Sr 23:59:00#", ":Sr 00:00:30#"))
+        Main.RASub.Checked = True
+        Assert.Equal(":Sr 23:58:59.5#", Relay(":Sr 00:00:30.0#", ":Sr 23:58:59.5#"))
 
         Main.ButtonLog.PerformClick()
-        Assert.Equal(FormMainTests.Lines("LastRa    = :Sr 12:30:36.2", ":Sr 12:32:06.7", "LastDec   = :Sd +45*10:20", ":Sd +45*09:50", "", ""), Main.TextBox1.Text)
+        Assert.Equal(FormMainTests.Lines("LastRa    = :Sr 00:00:30.0", ":Sr 23:58:59.5", "LastDec   = :Sd +45*10:20", ":Sd +45*09:50", "", ""), Main.TextBox1.Text)
     End Sub
 
     <Fact>
@@ -163,14 +164,22 @@ Public Class RelayTests
     End Sub
 
     <Fact>
-    Sub J2000ModeKeepsRaTenthsAndSouthernDec()
+    Sub J2000ModeKeepsRaTenthsAndSouthernDecAndCarriesRoundedSeconds()
         FormMainTests.TestAt(Main, "2026", "12", "15.00")
         Main.CheckBoxEpoch.Checked = True
+        Main.CheckBoxShowAdj.Checked = True
         Start()
         Software.Send(":Sr 06:45:09.0#")
         Software.Take(1)
         Software.Send(":Sd -16*42:58#")
         Assert.Equal(":Sr 06:46:21.2#:Sd -16*44:45#", Mount.Take(29))
+        ' Seconds of 59.9 round up into the next minute.
+        Software.Send(":Sr 12:30:42#")
+        Software.Take(1)
+        Software.Send(":Sd +45*10:55#")
+        Assert.Equal(":Sr 12:32:00#:Sd +45*02:00#", Mount.Take(27))
+        ' The second pair's lines make the box scroll.
+        Assert.EndsWith(FormMainTests.Lines("NewDecCmd = :Sd +45*02:00#", "", ""), Main.TextBox1.Text)
     End Sub
 
     <Fact>
@@ -216,15 +225,18 @@ Public Class RelayTests
 
     <Fact>
     Sub ListComsShowsFolderPortsWithDevicesSorted()
+        ' A device whose name has a closing parenthesis before its port part.
+        Process.Start("ln", "-s ""Prolific(R) USB-to-Serial"" COM5").WaitForExit()
         Using Third As New Peer("COM10", "other")
             Main.ButtonGetCom.PerformClick()
             Dim Ports As Form_Ports = Application.OpenForms.OfType(Of Form_Ports)().Single()
             Dim Lines As String() = Ports.ListBox1.Items.Cast(Of String)().ToArray()
             Ports.Close()
-            Assert.Equal(3, Lines.Length)
+            Assert.Equal(4, Lines.Length)
             Assert.Matches("^COM10     /dev/pts/\d+$", Lines(0))
             Assert.Matches("^COM3     /dev/pts/\d+$", Lines(1))
             Assert.Matches("^COM4     /dev/pts/\d+$", Lines(2))
+            Assert.Equal("COM5     Prolific(R) USB-to-Serial", Lines(3))
         End Using
     End Sub
 End Class
