@@ -292,7 +292,7 @@ Public Class FormMain
         Dim RsS As Integer
         Dim PosRaS As Single
         Dim Start As Long
-        Dim Stop_Renamed As Long
+        Dim Current As Long
         Dim Response As String
         Dim RsSt As Integer
         Dim F1 As Integer
@@ -306,8 +306,8 @@ Public Class FormMain
         Do While Microsoft.VisualBasic.Right(DataIn, 1) <> "#"
             DataIn = DataIn & SerialPort1.ReadExisting
             'Current time (Sec)
-            Stop_Renamed = Int(Date.Now.Ticks / 10000000)
-            If (Stop_Renamed - Start) > 2 Then
+            Current = Int(Date.Now.Ticks / 10000000)
+            If (Current - Start) > 2 Then
                 'Exit if timed out
                 Command = False
                 Exit Do
@@ -722,7 +722,7 @@ Public Class FormMain
 
     Private Sub ButtonRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRestore.Click
 
-        Dim Fname As String
+        Dim Direction As String
 
         OpenFileDialog1.ReadOnlyChecked = True
         OpenFileDialog1.Filter = "Adjust RA/DEC files (*.txt)|*.txt|All Files (*.*)|*.*"
@@ -740,13 +740,13 @@ Public Class FormMain
                     ' the radio unchanged.
                     While Not MyReader.EndOfStream
                         RAadjust.Text = MyReader.ReadLine
-                        Fname = LCase(MyReader.ReadLine)
-                        If Fname = "ra-add" Then RAadd.Checked = True
-                        If Fname = "ra-sub" Then RASub.Checked = True
+                        Direction = LCase(MyReader.ReadLine)
+                        If Direction = "ra-add" Then RAadd.Checked = True
+                        If Direction = "ra-sub" Then RASub.Checked = True
                         DECadjust.Text = MyReader.ReadLine
-                        Fname = LCase(MyReader.ReadLine)
-                        If Fname = "dec-add" Then DECadd.Checked = True
-                        If Fname = "dec-sub" Then DECsub.Checked = True
+                        Direction = LCase(MyReader.ReadLine)
+                        If Direction = "dec-add" Then DECadd.Checked = True
+                        If Direction = "dec-sub" Then DECsub.Checked = True
                     End While
                 End Using
             Catch ex As Exception
