@@ -293,7 +293,6 @@ Public Class FormMain
         Dim PosRaS As Single
         Dim Start As Long
         Dim Current As Long
-        Dim Response As String
         Dim RsSt As Integer
         Dim F1 As Integer
         Dim Ts As Integer
@@ -469,7 +468,7 @@ Public Class FormMain
                 ' A later :MS first discards whatever the mount has queued in reply to the held
                 ' :Sr/:Sd. This ends the ignore window.
                 If Mid(Cmds(A), 1, 3) = ":MS" And IgnoreResp Then
-                    Response = SerialPort2.ReadExisting()
+                    SerialPort2.ReadExisting()
                     IgnoreResp = False
                 End If
             Next
@@ -798,14 +797,8 @@ Public Class FormMain
 
     Private Sub ButtonNow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNow.Click
         Dim D As DateTime
-        Dim Y As Integer
-        Dim M As Integer
-        Dim Dd As Integer
 
         D = System.DateTime.Now
-        Y = D.Year
-        M = D.Month
-        Dd = D.Day
 
         MaskedTextBoxYear.Text = Format(D.Year, "0000")
         MaskedTextBoxMonth.Text = Format(D.Month, "00")
@@ -854,7 +847,6 @@ Public Class FormMain
         Dim i As Double
         Dim f As Double
         Dim decOut As Double
-        Dim Result As String
         Dim de As Double
         Dim deNew As Double
         Dim sign As String
@@ -993,8 +985,6 @@ Public Class FormMain
         NewDecM = Format(minutes, "00")
         NewDecS = Format(secs, "00")
 
-        Result = NewDecD & ":" & NewDecM & ":" & Format(secs, "00.0")
-
         ' Callers ignore this value.
         Return 1
     End Function
@@ -1003,11 +993,7 @@ Public Class FormMain
     ''' For example, 12 h 30 m 36 s gives 12 + 0.5 + 0.01 = 12.51 h.
     ''' </summary>
     Public Function RAtoHours(ByVal RaH As Integer, ByVal RaM As Integer, ByVal RaS As Single)
-        Dim RAhours As Double
-
-        RAhours = RaH + (RaM / 60.0) + (RaS / 3600)
-
-        RAtoHours = RAhours
+        RAtoHours = RaH + (RaM / 60.0) + (RaS / 3600)
     End Function
 
 
@@ -1037,9 +1023,6 @@ Public Class FormMain
     Private Function JDate(ByVal Y As Integer, ByVal M As Integer, ByVal D As Single)
         Dim A As Double
         Dim B As Double
-        Dim c As Double
-        Dim DC As Integer
-        Dim DE As Integer
 
         ' January and February count as months 13 and 14 of the previous year. B is the Gregorian
         ' correction.
@@ -1050,15 +1033,10 @@ Public Class FormMain
 
         A = Fix(Y / 100.0)
         B = 2.0 - A + Fix(A / 4.0)
-        DE = Y + 4716
-
-        DC = CInt((30.6001 * (M + 1)))
 
         ' For example, 2000-01-01.5 gives Y = 1999, M = 13, B = -13 and 2452653 + 428 + 1.5 - 13 -
         ' 1524.5 = 2451545.0.
-        c = (Fix(365.25 * (Y + 4716)) + Fix(30.6001 * (M + 1))) + D + B - 1524.5
-
-        JDate = c
+        JDate = (Fix(365.25 * (Y + 4716)) + Fix(30.6001 * (M + 1))) + D + B - 1524.5
     End Function
 
     Private Function JDate2(ByVal Y As Integer, ByVal M As Integer, ByVal D As Single)
