@@ -380,7 +380,7 @@ Public Class FormMain
                         ' keeps the old and new text for Show Last.
                         F1 = InStr(DataIn, ":Sr ")
                         LastRA = Mid(DataIn, F1, Cmds(A).Length) & vbNewLine & Cmds(A)
-                        Mid(DataIn, F1, Cmds(A).Length) = CStr(Cmds(A))
+                        Mid(DataIn, F1, Cmds(A).Length) = Cmds(A)
                     End If
                 End If
 
@@ -459,7 +459,7 @@ Public Class FormMain
                         Mid(Cmds(A), 12, 2) = Format(DecSInt, "00")
                         F1 = InStr(DataIn, ":Sd ")
                         LastDEC = Mid(DataIn, F1, Cmds(A).Length) & NL & Cmds(A)
-                        Mid(DataIn, F1, Cmds(A).Length) = CStr(Cmds(A))
+                        Mid(DataIn, F1, Cmds(A).Length) = Cmds(A)
 
                     End If
 
@@ -614,7 +614,7 @@ Public Class FormMain
     End Sub
 
     Private Sub ComboBoxBaud1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxBaud1.SelectedIndexChanged
-        SerialPort1.BaudRate = (ComboBoxBaud1.SelectedItem)
+        SerialPort1.BaudRate = ComboBoxBaud1.SelectedItem
     End Sub
 
     Private Sub ComboBoxParity1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxParity1.SelectedIndexChanged
