@@ -850,19 +850,9 @@ Public Class FormMain
         Dim de As Double
         Dim deNew As Double
         Dim sign As String
-        Dim jdInit As Double = 2433282.423
-        Dim jdFinal As Double = 2451545.0
         Dim minutes As Double
         Dim pi As Double
         Dim raOut As Double
-        Dim raIn As Double = 11.640266666666665
-        Dim decIn As Double = 89.37086111111111
-
-        ' The values set in the declarations above are always replaced by the arguments.
-        jdFinal = FinalEpoch
-        jdInit = InitEpoch
-        raIn = RAhours
-        decIn = DECdegs
 
         Dim ra As Double
         Dim raNew As Double
@@ -872,8 +862,8 @@ Public Class FormMain
 
         ' T0 and T are in tropical centuries (36524.219878 days): T0 is counted from the 1950
         ' epoch to the start epoch, and T from the start epoch to the end epoch.
-        T0 = (jdInit - 2433282.423) / 36524.219878
-        T = (jdFinal - jdInit) / 36524.219878
+        T0 = (InitEpoch - J1950) / 36524.219878
+        T = (FinalEpoch - InitEpoch) / 36524.219878
 
         Dim R1 As Double
         Dim x As Double
@@ -901,8 +891,8 @@ Public Class FormMain
         pi = 4 * Math.Atan(1)
 
         ' RA hours are converted to radians through degrees (1 h = 15 degrees).
-        ra = 15.0 * pi / 180.0 * raIn
-        de = pi / 180.0 * decIn
+        ra = 15.0 * pi / 180.0 * RAhours
+        de = pi / 180.0 * DECdegs
 
         x = Math.Cos(de) * Math.Cos(ra)
         y = Math.Cos(de) * Math.Sin(ra)
