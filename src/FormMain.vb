@@ -299,13 +299,13 @@ Public Class FormMain
 
         DataIn = ""
         'Starting time (sec)
-        Start = Int(Date.Now.Ticks / 10000000)
+        Start = Int(Date.Now.Ticks / TimeSpan.TicksPerSecond)
         ' Reads until the last character received is "#". The timer uses whole seconds, so the
         ' timeout lasts between 2 and 3 seconds.
         Do While Microsoft.VisualBasic.Right(DataIn, 1) <> "#"
             DataIn = DataIn & SerialPort1.ReadExisting
             'Current time (Sec)
-            Current = Int(Date.Now.Ticks / 10000000)
+            Current = Int(Date.Now.Ticks / TimeSpan.TicksPerSecond)
             If (Current - Start) > 2 Then
                 'Exit if timed out
                 Command = False
