@@ -47,6 +47,15 @@ Public Class RelayTests
         Assert.Equal("Stop", Main.ButtonStart.Text)
     End Sub
 
+    ''' <summary>Fixes the date at 2026-12-15, then starts in J2000 mode with Show Adjustments on.</summary>
+    Private Sub StartJ2000Mode()
+        FormMainTests.TestAt(Main, "2026", "12", "15.00")
+        Main.CheckBoxEpoch.Checked = True
+        Main.CheckBoxShowAdj.Checked = True
+        Main.TextBox1.Text = ""
+        Start()
+    End Sub
+
     Private Sub SetAdjust(Ra As String, RaAdd As Boolean, Dec As String, DecAdd As Boolean)
         Main.RAadjust.Text = Ra
         Main.RAadd.Checked = RaAdd
@@ -138,11 +147,7 @@ Public Class RelayTests
 
     <Fact>
     Sub J2000ModeHoldsRaAndSendsPrecessedPair()
-        FormMainTests.TestAt(Main, "2026", "12", "15.00")
-        Main.CheckBoxEpoch.Checked = True
-        Main.CheckBoxShowAdj.Checked = True
-        Main.TextBox1.Text = ""
-        Start()
+        StartJ2000Mode()
 
         Software.Send(":Sr 12:30:36#")
         Assert.Equal("1", Software.Take(1))
@@ -165,10 +170,7 @@ Public Class RelayTests
 
     <Fact>
     Sub J2000ModeKeepsRaTenthsAndSouthernDecAndCarriesRoundedSeconds()
-        FormMainTests.TestAt(Main, "2026", "12", "15.00")
-        Main.CheckBoxEpoch.Checked = True
-        Main.CheckBoxShowAdj.Checked = True
-        Start()
+        StartJ2000Mode()
         Software.Send(":Sr 06:45:09.0#")
         Software.Take(1)
         Software.Send(":Sd -16*42:58#")
